@@ -1,0 +1,7 @@
+namespace AxULTIMAWATERFALLLib
+{
+    /// <summary>
+    /// The sender is the AxUltimaWaterfall instance that raised the event.
+    /// </summary>
+    public delegate void _DUltimaWaterfallEvents_CrossHairEventHandler(object sender, _DUltimaWaterfallEvents_CrossHairEvent e);
+}

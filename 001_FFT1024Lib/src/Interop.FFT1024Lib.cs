@@ -19,6 +19,12 @@ namespace FFT1024Lib
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DFFT1024
     {
+        /// <summary>
+        /// GetPowerPt divided by PowerScaler reads in dB.
+        /// </summary>
+        [DispId(0x1)]
+        short PowerScaler { get; }
+
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(0x3)]
         void Waveform([MarshalAs(UnmanagedType.Struct)] Object data);
@@ -142,6 +148,9 @@ namespace FFT1024Lib
     [ComImport]
     public class FFT1024Class : _DFFT1024, FFT1024, _DFFT1024Events_Event
     {
+        [DispId(1)]
+        public virtual extern short PowerScaler { get; }
+
         /// <summary>
         /// These DispIds must stay in sync with _DFFT1024.
         /// </summary>

@@ -14,6 +14,90 @@ namespace XCHARTLib {
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DXChart {
         
+        [DispId(1)]
+        short ActiveChannel { get; set; }
+        
+        [DispId(2)]
+        bool BaseLineLegend { get; set; }
+        
+        [DispId(3)]
+        short Channel { get; set; }
+        
+        [DispId(4)]
+        int ChannelMask { get; set; }
+        
+        [DispId(5)]
+        string ChartText { get; set; }
+        
+        [DispId(6)]
+        enumDigitalMask DigitalMask { get; set; }
+        
+        [DispId(7)]
+        short GridSpacingX { get; set; }
+        
+        [DispId(8)]
+        short GridSpacingY { get; set; }
+        
+        [DispId(9)]
+        bool GroupSetting { get; set; }
+        
+        [DispId(10)]
+        bool Lock { get; set; }
+        
+        [DispId(11)]
+        bool MarkWdqEvent { get; set; }
+        
+        [DispId(12)]
+        uint PEraseBar { get; set; }
+        
+        [DispId(13)]
+        uint PGrid { get; set; }
+        
+        [DispId(14)]
+        uint PText { get; set; }
+        
+        [DispId(15)]
+        short PenSize { get; set; }
+        
+        [DispId(16)]
+        bool ScrollMode { get; set; }
+        
+        [DispId(17)]
+        bool ShowEraseBar { get; set; }
+        
+        [DispId(18)]
+        bool ShowLegend { get; set; }
+        
+        [DispId(19)]
+        bool SolidBaseLine { get; set; }
+        
+        [DispId(20)]
+        short Step { get; set; }
+        
+        [DispId(21)]
+        int Xmax { get; set; }
+        
+        [DispId(22)]
+        bool SumWaveforms { get; set; }
+        
+        [DispId(23)]
+        bool DoubleActiveTrace { get; set; }
+        
+        [DispId(24)]
+        short Persist { get; set; }
+        
+        [DispId(25)]
+        string Key { get; set; }
+        
+        /// <summary>
+        /// The line colour of channel Idx, as an OLE colour.
+        /// </summary>
+        [DispId(32)]
+        uint get_PLine(short Idx);
+        
+        [DispId(32)]
+        void set_PLine(short Idx, uint p1);
+        
         ///Return type: void
         ///Data: VARIANT
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]

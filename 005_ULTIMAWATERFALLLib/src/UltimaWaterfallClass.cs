@@ -13,6 +13,38 @@ namespace ULTIMAWATERFALLLib {
     [ClassInterface(ClassInterfaceType.None)]
     public class UltimaWaterfallClass : _DUltimaWaterfall, UltimaWaterfall, _DUltimaWaterfallEvents_Event {
         
+        [DispId(1)]
+        public virtual extern string Key { get; set; }
+        
+        [DispId(2)]
+        public virtual extern enumColorScale ScalingMethod { get; set; }
+        
+        [DispId(3)]
+        public virtual extern int Xmax { get; set; }
+        
+        [DispId(4)]
+        public virtual extern enumCharDir ChartDirection { get; set; }
+        
+        [DispId(5)]
+        public virtual extern enumCharType ChartType { get; set; }
+        
+        [DispId(6)]
+        public virtual extern short ColorDepth { get; set; }
+        
+        /// <summary>
+        /// Colour idx of the scale, as an OLE colour.
+        /// </summary>
+        [DispId(10)]
+        public virtual extern uint get_ColorScale(short idx);
+        
+        [DispId(10)]
+        public virtual extern void set_ColorScale(short idx, uint p1);
+        
+        public virtual extern void add_CrossHair(_DUltimaWaterfallEvents_CrossHairEventHandler handler);
+        public virtual extern void remove_CrossHair(_DUltimaWaterfallEvents_CrossHairEventHandler handler);
+        public virtual extern void add_ControlError(_DUltimaWaterfallEvents_ControlErrorEventHandler handler);
+        public virtual extern void remove_ControlError(_DUltimaWaterfallEvents_ControlErrorEventHandler handler);
+        
         /// <summary>
         /// The runtime binds these extern members to the COM object. Their DispIds must match the
         /// control's type library and _DUltimaWaterfall.

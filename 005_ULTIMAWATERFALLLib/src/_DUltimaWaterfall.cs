@@ -12,6 +12,33 @@ namespace ULTIMAWATERFALLLib {
     [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FHidden)]
     public interface _DUltimaWaterfall {
         
+        [DispId(1)]
+        string Key { get; set; }
+        
+        [DispId(2)]
+        enumColorScale ScalingMethod { get; set; }
+        
+        [DispId(3)]
+        int Xmax { get; set; }
+        
+        [DispId(4)]
+        enumCharDir ChartDirection { get; set; }
+        
+        [DispId(5)]
+        enumCharType ChartType { get; set; }
+        
+        [DispId(6)]
+        short ColorDepth { get; set; }
+        
+        /// <summary>
+        /// Colour idx of the scale, as an OLE colour.
+        /// </summary>
+        [DispId(10)]
+        uint get_ColorScale(short idx);
+        
+        [DispId(10)]
+        void set_ColorScale(short idx, uint p1);
+        
         /// <summary>
         /// Data is marshalled as a VARIANT, so any object the runtime can turn into a VARIANT, such
         /// as an array, can be passed.

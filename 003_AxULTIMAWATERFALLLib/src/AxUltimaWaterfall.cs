@@ -4,6 +4,7 @@ using System.Runtime.CompilerServices;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
+using AxHost = ActiveXStandIns.AxHost;
 
 
 namespace AxULTIMAWATERFALLLib

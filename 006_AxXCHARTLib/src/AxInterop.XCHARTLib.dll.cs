@@ -4,6 +4,7 @@ namespace AxXCHARTLib {
     using System.Runtime.InteropServices;
     using System.Windows.Forms;
     using System.Drawing;
+    using AxHost = ActiveXStandIns.AxHost;
     
     
     /// <summary>

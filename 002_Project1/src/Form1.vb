@@ -22,11 +22,11 @@ Friend Class Form1
         If Not formdone Then Exit Sub
 
         If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
-            UltimaWaterfall1.ChartType = enumCharType.c3Dwaterfall
+            UltimaWaterfall1.ChartType = enumCharType.uw3D
             Option5.Enabled = False
             Option6.Enabled = False
         Else
-            UltimaWaterfall1.ChartType = enumCharType.cWaterfall
+            UltimaWaterfall1.ChartType = enumCharType.uw2D
             Option5.Enabled = True
             Option6.Enabled = True
         End If
@@ -61,12 +61,12 @@ Friend Class Form1
 
     Private Sub Option5_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option5.CheckedChanged
         If Not formdone Then Exit Sub
-        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.cRight2Left
+        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.uwR2L
     End Sub
 
     Private Sub Option6_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option6.CheckedChanged
         If Not formdone Then Exit Sub
-        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.cRight2Left_iDir
+        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.uwR2Lx
     End Sub
 
     Private Sub XChart1_CrossHair(ByVal eventSender As System.Object, ByVal eventArgs As AxXCHARTLib._DXChartEvents_CrossHairEvent) Handles XChart1.CrossHair
@@ -81,23 +81,23 @@ Friend Class Form1
     Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         bRunning = False
 
-        UltimaWaterfall1.ChartType = enumCharType.c3Dwaterfall
-        UltimaWaterfall1.ChartDirection = enumCharDir.cTop2Bottom
+        UltimaWaterfall1.ChartType = enumCharType.uw3D
+        UltimaWaterfall1.ChartDirection = enumCharDir.uwSlope
 
         ' Relies on the chart type's numeric value being a valid CheckState value.
         Check1.CheckState = UltimaWaterfall1.ChartType
-        If UltimaWaterfall1.ChartType = enumCharType.c3Dwaterfall Then Option1.Text = "-45 degree"
+        If UltimaWaterfall1.ChartType = enumCharType.uw3D Then Option1.Text = "-45 degree"
 
         Select Case UltimaWaterfall1.ChartDirection
-            Case enumCharDir.cRight2Left
+            Case enumCharDir.uwR2L
                 Option1.Checked = True
-            Case enumCharDir.cTop2Bottom
+            Case enumCharDir.uwSlope
                 Option2.Checked = True
-            Case enumCharDir.cBottom2Top
+            Case enumCharDir.uwB2T
                 Option3.Checked = True
-            Case enumCharDir.cLeft2Right
+            Case enumCharDir.uwT2B
                 Option4.Checked = True
-            Case enumCharDir.cLeft2Right_iDir
+            Case enumCharDir.uwNSlope
                 Option1.Checked = True
         End Select
 
@@ -108,22 +108,22 @@ Friend Class Form1
 
     Private Sub Option1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option1.CheckedChanged
         If Not formdone Then Exit Sub
-        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.cLeft2Right_iDir
+        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.uwNSlope
     End Sub
 
     Private Sub Option2_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option2.CheckedChanged
         If Not formdone Then Exit Sub
-        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.cTop2Bottom
+        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.uwSlope
     End Sub
 
     Private Sub Option3_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option3.CheckedChanged
         If Not formdone Then Exit Sub
-        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.cBottom2Top
+        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.uwB2T
     End Sub
 
     Private Sub Option4_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option4.CheckedChanged
         If Not formdone Then Exit Sub
-        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.cLeft2Right
+        If eventSender.Checked Then UltimaWaterfall1.ChartDirection = enumCharDir.uwT2B
     End Sub
 
 
@@ -160,20 +160,20 @@ Friend Class Form1
         If eventArgs.y > dcHeight Then eventArgs.y = dcHeight
 
         Select Case UltimaWaterfall1.ChartDirection
-            Case enumCharDir.cRight2Left
+            Case enumCharDir.uwR2L
                 ' Each pixel column is one tick, so the distance from the right edge times 0.1
                 ' gives seconds ago.
                 Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.y) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(dcWidth - eventArgs.x) * 0.1, "0.00sec")
-            Case enumCharDir.cRight2Left_iDir
+            Case enumCharDir.uwR2Lx
                 Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(dcHeight - eventArgs.y) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(dcWidth - eventArgs.x) * 0.1, "0.00sec")
-            Case enumCharDir.cTop2Bottom
+            Case enumCharDir.uwSlope
                 eventArgs.y = dcHeight - eventArgs.y
                 ' Subtracting y removes the sideways offset that grows with each row, leaving the
                 ' frequency bin.
                 eventArgs.x = eventArgs.x - eventArgs.y
                 Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(eventArgs.y) * 0.1, "0.00sec")
-            Case enumCharDir.cLeft2Right_iDir
-                If UltimaWaterfall1.ChartType = enumCharType.cWaterfall Then
+            Case enumCharDir.uwNSlope
+                If UltimaWaterfall1.ChartType = enumCharType.uw2D Then
                     eventArgs.x = eventArgs.x - eventArgs.y
                     Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(eventArgs.y) * 0.1, "0.00sec")
                 Else
@@ -183,9 +183,9 @@ Friend Class Form1
                     eventArgs.x = eventArgs.x - eventArgs.y
                     Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(eventArgs.y) * 0.1, "0.00sec")
                 End If
-            Case enumCharDir.cBottom2Top
+            Case enumCharDir.uwB2T
                 Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(dcHeight - eventArgs.y) * 0.1, "0.00sec")
-            Case enumCharDir.cLeft2Right
+            Case enumCharDir.uwT2B
                 Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(eventArgs.y) * 0.1, "0.00sec")
         End Select
     End Sub

@@ -2,7 +2,7 @@
 ' Form1 calls. Format hands on to Strings.Format; twips come from the screen's DPI, 1440 twips an
 ' inch.
 Public Module VB6
-    Public Function Format(ByVal Expression As Object, Optional ByVal Style As String = "") As String
+    Public Function Format(ByVal Expression As Object, ByVal Style As String) As String
         Return Strings.Format(Expression, Style)
     End Function
 

@@ -177,5 +177,8 @@ Public Class Form1Tests
         Clipboard.Clear()
         form.Command3.PerformClick()
         Assert.True(Clipboard.ContainsImage())
+        ' A later row must leave the copied picture whole: under Mono, reading a disposed one throws.
+        Tick()
+        Clipboard.GetDataObject().GetData(DataFormats.Bitmap)
     End Sub
 End Class

@@ -76,7 +76,7 @@ namespace ActiveXStandIns
 
         public void Copy2Clipboard()
         {
-            Clipboard.SetImage(picture ?? new Bitmap(Math.Max(1, Width), Math.Max(1, Height)));
+            Clipboard.SetImage(picture != null ? new Bitmap(picture) : new Bitmap(Math.Max(1, Width), Math.Max(1, Height)));
         }
 
         protected override void OnPaint(PaintEventArgs e)

@@ -119,7 +119,20 @@ namespace ULTIMAWATERFALLLib {
             this.m_ConnectionPointContainer = ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(container));
         }
         
+        /// <summary>
+        /// Unadvises every sink and releases the connection point; the next add calls Init again.
+        /// </summary>
         public  void Dispose() {
+            lock(this) {
+                if ((this.m_ConnectionPoint != null)) {
+                    foreach (ULTIMAWATERFALLLib._DUltimaWaterfallEvents_SinkHelper sinkHelper in this.m_aEventSinkHelpers) {
+                        this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+                    }
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                    this.m_ConnectionPoint = null;
+                    this.m_aEventSinkHelpers = null;
+                }
+            }
             System.GC.SuppressFinalize(this);
         }
         

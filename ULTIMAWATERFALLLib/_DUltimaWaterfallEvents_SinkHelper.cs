@@ -27,15 +27,15 @@ namespace ULTIMAWATERFALLLib {
         /// <summary>
         /// Every sink receives both events, so a sink created for ControlError skips this call.
         /// </summary>
-        public void CrossHair(short a, short b) {
+        public void CrossHair(short x, short y) {
             if ((this.m_CrossHairDelegate != null)) {
-                this.m_CrossHairDelegate(a, b);
+                this.m_CrossHairDelegate(x, y);
             }
         }
         
-        public void ControlError(short a) {
+        public void ControlError(short err) {
             if ((this.m_ControlErrorDelegate != null)) {
-                this.m_ControlErrorDelegate(a);
+                this.m_ControlErrorDelegate(err);
             }
         }
         

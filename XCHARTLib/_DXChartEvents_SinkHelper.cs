@@ -16,15 +16,14 @@ namespace XCHARTLib {
         /// The control calls both event methods on every advised sink, so a null delegate makes the
         /// unwanted event a no-op.
         /// </summary>
-        public void ChartChanged(int a, int b) {
+        public void ChartChanged(int Min, int Max) {
             if ((this.m_ChartChangedDelegate != null)) {
-                // The arguments arrive as the control's Min and Max, in that order.
-                this.m_ChartChangedDelegate(a, b);
+                this.m_ChartChangedDelegate(Min, Max);
             }
         }
-        public void CrossHair(int a) {
+        public void CrossHair(int Offset) {
             if ((this.m_CrossHairDelegate != null)) {
-                this.m_CrossHairDelegate(a);
+                this.m_CrossHairDelegate(Offset);
             }
         }
         internal _DXChartEvents_SinkHelper() {

@@ -154,8 +154,7 @@ namespace AxULTIMAWATERFALLLib
         public virtual Color get_ColorScale(System.Int16 idx)
         {
             if (ocx == null) throw new InvalidActiveXStateException("get_ColorScale", ActiveXInvokeKind.MethodInvoke);
-            uint c = ocx.get_ColorScale(idx);
-            return GetColorFromOleColor(c);
+            return GetColorFromOleColor(ocx.get_ColorScale(idx));
         }
 
         public virtual void set_ColorScale(System.Int16 idx, uint param0) {

@@ -237,13 +237,13 @@ namespace AxXCHARTLib {
                 if ((this.ocx == null)) {
                     throw new AxHost.InvalidActiveXStateException("PEraseBar", AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                return ((System.Drawing.Color)(GetColorFromOleColor(this.ocx.PEraseBar)));
+                return GetColorFromOleColor(this.ocx.PEraseBar);
             }
             set {
                 if ((this.ocx == null)) {
                     throw new AxHost.InvalidActiveXStateException("PEraseBar", AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                this.ocx.PEraseBar = ((uint)(GetOleColorFromColor(value)));
+                this.ocx.PEraseBar = GetOleColorFromColor(value);
             }
         }
         
@@ -255,13 +255,13 @@ namespace AxXCHARTLib {
                 if ((this.ocx == null)) {
                     throw new AxHost.InvalidActiveXStateException("PGrid", AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                return ((System.Drawing.Color)(GetColorFromOleColor(this.ocx.PGrid)));
+                return GetColorFromOleColor(this.ocx.PGrid);
             }
             set {
                 if ((this.ocx == null)) {
                     throw new AxHost.InvalidActiveXStateException("PGrid", AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                this.ocx.PGrid = ((uint)(GetOleColorFromColor(value)));
+                this.ocx.PGrid = GetOleColorFromColor(value);
             }
         }
         
@@ -273,13 +273,13 @@ namespace AxXCHARTLib {
                 if ((this.ocx == null)) {
                     throw new AxHost.InvalidActiveXStateException("PText", AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                return ((System.Drawing.Color)(GetColorFromOleColor(this.ocx.PText)));
+                return GetColorFromOleColor(this.ocx.PText);
             }
             set {
                 if ((this.ocx == null)) {
                     throw new AxHost.InvalidActiveXStateException("PText", AxHost.ActiveXInvokeKind.PropertySet);
                 }
-                this.ocx.PText = ((uint)(GetOleColorFromColor(value)));
+                this.ocx.PText = GetOleColorFromColor(value);
             }
         }
         
@@ -535,8 +535,7 @@ namespace AxXCHARTLib {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("get_PLine", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            uint result = this.ocx.get_PLine(idx);
-            return ((System.Drawing.Color)(GetColorFromOleColor(result)));
+            return GetColorFromOleColor(this.ocx.get_PLine(idx));
         }
         
         /// <summary>
@@ -566,8 +565,7 @@ namespace AxXCHARTLib {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("get_Ymax", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int result = this.ocx.get_Ymax(idx);
-            return result;
+            return this.ocx.get_Ymax(idx);
         }
         
         public virtual void set_Ymax(short idx, int param0) {
@@ -581,8 +579,7 @@ namespace AxXCHARTLib {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("get_Ymin", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int result = this.ocx.get_Ymin(idx);
-            return result;
+            return this.ocx.get_Ymin(idx);
         }
         
         public virtual void set_Ymin(short idx, int param0) {
@@ -596,8 +593,7 @@ namespace AxXCHARTLib {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("get_BaseLine", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int result = this.ocx.get_BaseLine(idx);
-            return result;
+            return this.ocx.get_BaseLine(idx);
         }
         
         public virtual void set_BaseLine(short idx, int param0) {

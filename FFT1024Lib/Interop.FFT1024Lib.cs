@@ -84,7 +84,6 @@ namespace FFT1024Lib
         /// </summary>
         void Init()
         {
-            IConnectionPoint cp = null;
             // These 16 bytes are the interface ID of the component's event source, which
             // FindConnectionPoint looks up. The Guid constructor throws unless the array holds
             // exactly 16 bytes.
@@ -97,8 +96,7 @@ namespace FFT1024Lib
                                   });
             // A failing HRESULT, such as when the component exposes no connection point for this
             // ID, is thrown as a COMException.
-            m_ConnectionPointContainer.FindConnectionPoint(ref g, out cp);
-            m_ConnectionPoint = (IConnectionPoint) cp;
+            m_ConnectionPointContainer.FindConnectionPoint(ref g, out m_ConnectionPoint);
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 

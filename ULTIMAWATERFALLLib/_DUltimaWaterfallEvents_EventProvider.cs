@@ -16,10 +16,8 @@ namespace ULTIMAWATERFALLLib {
         /// because removal clears both the connection point and the list.
         /// </summary>
         private void Init() {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint tempConnectionPoint = null;
             System.Guid tmpGuid= new System.Guid(new byte[] { 16, 160, 194, 194, 72, 201, 58, 72, 182, 249, 208, 16, 70, 237, 160, 38 });
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(tempConnectionPoint));
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out this.m_ConnectionPoint);
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
@@ -47,13 +45,11 @@ namespace ULTIMAWATERFALLLib {
                 // does nothing; an unknown handler is also ignored.
                 if ((this.m_aEventSinkHelpers != null)) {
                     int cnt = this.m_aEventSinkHelpers.Count;
-                    int index = 0;
-                    for (index = 0; (index < cnt); index = (index + 1)) {
+                    for (int index = 0; (index < cnt); index = (index + 1)) {
                         ULTIMAWATERFALLLib._DUltimaWaterfallEvents_SinkHelper sinkHelper = ((ULTIMAWATERFALLLib._DUltimaWaterfallEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
                         // Only the first sink with an equal delegate is removed, so a handler
                         // added twice needs two removals.
-                        if ((((sinkHelper.m_CrossHairDelegate != null) && sinkHelper.m_CrossHairDelegate.Equals(handler)) 
-                                    == true)) {
+                        if (((sinkHelper.m_CrossHairDelegate != null) && sinkHelper.m_CrossHairDelegate.Equals(handler))) {
                             this.m_aEventSinkHelpers.RemoveAt(index);
                             this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                             // cnt was taken before RemoveAt, so 1 means the list is now empty. The
@@ -92,11 +88,9 @@ namespace ULTIMAWATERFALLLib {
             lock(this) {
                 if ((this.m_aEventSinkHelpers != null)) {
                     int cnt = this.m_aEventSinkHelpers.Count;
-                    int index = 0;
-                    for (index = 0; (index < cnt); index = (index + 1)) {
+                    for (int index = 0; (index < cnt); index = (index + 1)) {
                         ULTIMAWATERFALLLib._DUltimaWaterfallEvents_SinkHelper sinkHelper = ((ULTIMAWATERFALLLib._DUltimaWaterfallEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
-                        if ((((sinkHelper.m_ControlErrorDelegate != null) && sinkHelper.m_ControlErrorDelegate.Equals(handler)) 
-                                    == true)) {
+                        if (((sinkHelper.m_ControlErrorDelegate != null) && sinkHelper.m_ControlErrorDelegate.Equals(handler))) {
                             this.m_aEventSinkHelpers.RemoveAt(index);
                             this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                             if ((cnt == 1)) {

@@ -16,7 +16,6 @@ namespace XCHARTLib {
         /// Runs lazily on the first add, and again after the last handler is removed.
         /// </summary>
         private void Init() {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP;
             // Identifies the outgoing interface to look up on the container.
             System.Guid g = new System.Guid(new byte[] {
                         248,
@@ -37,8 +36,7 @@ namespace XCHARTLib {
                         131});
             // Throws if the control exposes no matching connection point, leaving the connection
             // point null.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out this.m_ConnectionPoint);
             this.m_aEventSinkHelpers = new ArrayList();
         }
         public void add_ChartChanged(_DXChartEvents_ChartChangedEventHandler handler) {

@@ -39,7 +39,7 @@ Friend Class Form1
     End Sub
 
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-        XChart1.set_Ymin(CShort(0), 0)
+        XChart1.set_Ymin(0, 0)
         XChart1.SumWaveforms = False
         XChart1.Lock = False
         XChart1.DoubleActiveTrace = False
@@ -50,7 +50,7 @@ Friend Class Form1
         Timer1.Interval = 100
         Label3.Text = "0Hz"
         ' Nyquist limit: with a SampleRate of 2000 this shows 1000Hz.
-        Label4.Text = VB6.Format(CDbl(SampleRate / 2), "") & "Hz"
+        Label4.Text = VB6.Format(SampleRate / 2, "") & "Hz"
         Timer1.Enabled = True
         bRunning = True
     End Sub
@@ -75,7 +75,7 @@ Friend Class Form1
         If eventArgs.offset > XChart1.Xmax - 1 Then eventArgs.offset = XChart1.Xmax - 1
         ' Bin to frequency is SampleRate * bin / 1024; for example, bin 256 gives 2000 * 256 /
         ' 1024 = 500.00Hz.
-        Label1.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.offset) / 1024), "0.00") & "Hz " & VB6.Format(CDbl(FFT10241.GetPowerPt(CShort(eventArgs.offset)) / FFT10241.PowerScaler), "0.00dB")
+        Label1.Text = VB6.Format(SampleRate * eventArgs.offset / 1024, "0.00") & "Hz " & VB6.Format(FFT10241.GetPowerPt(CShort(eventArgs.offset)) / FFT10241.PowerScaler, "0.00dB")
     End Sub
 
     Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -145,7 +145,7 @@ Friend Class Form1
         UltimaWaterfall1.Chart(FFT10241.Power)
         ' This overwrites the cursor readout every tick, so the XChart1 cursor value only stays
         ' visible while stopped.
-        Label1.Text = VB6.Format(CDbl(SampleRate * CDbl(FFT10241.GetPeakIdx) / 1024), "0.00") & "Hz " & VB6.Format(CDbl(FFT10241.GetPowerPt(FFT10241.GetPeakIdx) / FFT10241.PowerScaler), "0.00dB")
+        Label1.Text = VB6.Format(SampleRate * FFT10241.GetPeakIdx / 1024, "0.00") & "Hz " & VB6.Format(FFT10241.GetPowerPt(FFT10241.GetPeakIdx) / FFT10241.PowerScaler, "0.00dB")
     End Sub
     Private Sub UltimaWaterfall1_CrossHair(ByVal eventSender As System.Object, ByVal eventArgs As AxULTIMAWATERFALLLib._DUltimaWaterfallEvents_CrossHairEvent) Handles UltimaWaterfall1.CrossHair
         Dim dcHeight, dcWidth As Long
@@ -163,30 +163,30 @@ Friend Class Form1
             Case enumCharDir.uwR2L
                 ' Each pixel column is one tick, so the distance from the right edge times 0.1
                 ' gives seconds ago.
-                Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.y) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(dcWidth - eventArgs.x) * 0.1, "0.00sec")
+                Label5.Text = VB6.Format(SampleRate * eventArgs.y / 1024, "0.00") & "Hz -" & VB6.Format((dcWidth - eventArgs.x) * 0.1, "0.00sec")
             Case enumCharDir.uwR2Lx
-                Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(dcHeight - eventArgs.y) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(dcWidth - eventArgs.x) * 0.1, "0.00sec")
+                Label5.Text = VB6.Format(SampleRate * (dcHeight - eventArgs.y) / 1024, "0.00") & "Hz -" & VB6.Format((dcWidth - eventArgs.x) * 0.1, "0.00sec")
             Case enumCharDir.uwSlope
                 eventArgs.y = dcHeight - eventArgs.y
                 ' Subtracting y removes the sideways offset that grows with each row, leaving the
                 ' frequency bin.
                 eventArgs.x = eventArgs.x - eventArgs.y
-                Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(eventArgs.y) * 0.1, "0.00sec")
+                Label5.Text = VB6.Format(SampleRate * eventArgs.x / 1024, "0.00") & "Hz -" & VB6.Format(eventArgs.y * 0.1, "0.00sec")
             Case enumCharDir.uwNSlope
                 If UltimaWaterfall1.ChartType = enumCharType.uw2D Then
                     eventArgs.x = eventArgs.x - eventArgs.y
-                    Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(eventArgs.y) * 0.1, "0.00sec")
+                    Label5.Text = VB6.Format(SampleRate * eventArgs.x / 1024, "0.00") & "Hz -" & VB6.Format(eventArgs.y * 0.1, "0.00sec")
                 Else
                     ' In 3D, the ColorDepth band is removed from y before the same diagonal
                     ' correction.
                     eventArgs.y = eventArgs.y - UltimaWaterfall1.ColorDepth
                     eventArgs.x = eventArgs.x - eventArgs.y
-                    Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(eventArgs.y) * 0.1, "0.00sec")
+                    Label5.Text = VB6.Format(SampleRate * eventArgs.x / 1024, "0.00") & "Hz -" & VB6.Format(eventArgs.y * 0.1, "0.00sec")
                 End If
             Case enumCharDir.uwB2T
-                Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(dcHeight - eventArgs.y) * 0.1, "0.00sec")
+                Label5.Text = VB6.Format(SampleRate * eventArgs.x / 1024, "0.00") & "Hz -" & VB6.Format((dcHeight - eventArgs.y) * 0.1, "0.00sec")
             Case enumCharDir.uwT2B
-                Label5.Text = VB6.Format(CDbl(SampleRate * CDbl(eventArgs.x) / 1024), "0.00") & "Hz -" & VB6.Format(CDbl(eventArgs.y) * 0.1, "0.00sec")
+                Label5.Text = VB6.Format(SampleRate * eventArgs.x / 1024, "0.00") & "Hz -" & VB6.Format(eventArgs.y * 0.1, "0.00sec")
         End Select
     End Sub
 

@@ -12,9 +12,6 @@ namespace XCHARTLib {
     [TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FControl)]
     public class XChartClass : _DXChart, XChart, _DXChartEvents_Event {
 
-        ///Return type: void
-        ///Data: VARIANT
-        
     #pragma warning disable 1591
 
         [DispId(1)]
@@ -106,6 +103,8 @@ namespace XCHARTLib {
         public virtual extern void add_CrossHair(_DXChartEvents_CrossHairEventHandler handler);
         public virtual extern void remove_CrossHair(_DXChartEvents_CrossHairEventHandler handler);
         
+        ///Return type: void
+        ///Data: VARIANT
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(26)]
         public virtual extern void Chart(
